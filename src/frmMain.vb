@@ -48,7 +48,7 @@ Partial Public Class frmMain
     ' Dortador's mods
     Private Sub chkDortadorPotionStacking_MouseUp( _
             ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
-            Handles chkDortadorPotionStacking.MouseUp
+            Handles chkBmanPotionStacking.MouseUp
 
         ' Toggles potion stacking. Offsets are chosen first, so an unsupported version exits
         ' before any file is opened. For "1.10 IT" only, bytes are then written straight into
@@ -231,7 +231,7 @@ L0:
     ' Dortador's mods
     Private Sub chkDortadorRelicsInUniques_MouseUp( _
             ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
-            Handles chkDortadorRelicsInUniques.MouseUp
+            Handles chkBmanRelicsInUniques.MouseUp
 
         ' Toggles relics in uniques. The two offsets are five bytes apart in every version (for
         ' example &HAAA49 minus &HAAA44), and every version uses the same byte strings. Errors go
@@ -315,7 +315,7 @@ L0:
     ' Dortador's mods - Show All Damage
     Private Sub chkDortadorShowDamage_MouseUp( _
             ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
-            Handles chkDortadorShowDamage.MouseUp
+            Handles chkBmanShowDamage.MouseUp
 
         ' Toggles showing all damage at three offsets. Patcher's result decides a follow-up: 1
         ' shows a reminder about the in-game 'Show Criticals' option, and 2, while pet damage is
@@ -428,7 +428,7 @@ L0:
         ElseIf intSuccess = 2 Then
 
             ' Any result other than 1 or 2 leads to no follow-up here.
-            If chkDortadorShowPetDamage.Checked = True Then
+            If chkBmanShowPetDamage.Checked = True Then
                 MsgBox("Dortador's 'Show Pet Damage' mod was active, the mod" & _
                         " you disabled must be active in order for it to" & _
                         " work.  Disabling Dortador's 'Show Pet Damage' mod for" & _
@@ -437,7 +437,7 @@ L0:
                 ' code does not raise MouseUp, so the handler has to be called directly for its
                 ' Patcher call to run. The pet handler only forwards e on to other calls, so
                 ' passing this handler's arguments is enough.
-                chkDortadorShowPetDamage.Checked = False
+                chkBmanShowPetDamage.Checked = False
                 chkDortadorShowPetDamage_MouseUp(Me, e)
             End If
         End If
@@ -452,7 +452,7 @@ L1:
     ' Dortador's mods
     Private Sub chkDortadorFlyingBodies_MouseUp( _
             ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
-            Handles chkDortadorFlyingBodies.MouseUp
+            Handles chkBmanFlyingBodies.MouseUp
 
         ' Toggles flying bodies at one offset. Unlike the other handlers, both byte strings vary
         ' by version, so the version is tested three times: once for the offset and once in each
@@ -560,7 +560,7 @@ L0:
     ' Dortador's mods
     Private Sub chkDortadorRelicsAreRelative_MouseUp( _
            ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
-           Handles chkDortadorRelicsAreRelative.MouseUp
+           Handles chkBmanRelicsAreRelative.MouseUp
 
         ' Toggles relative relics at a single version-dependent offset. All versions share one
         ' two-byte pair of strings.
@@ -628,7 +628,7 @@ L0:
     End Sub
 
     ' Dortador's mods
-    Private Sub chkDortadorRelicsInAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkDortadorRelicsInAll.MouseUp
+    Private Sub chkDortadorRelicsInAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRelicsInAll.MouseUp
 
         ' Toggles relics in all items at two offsets that are five bytes apart in every version
         ' (for example &HAA724 minus &HAA71F). Like the relics-in-uniques handler, but with a
@@ -709,7 +709,7 @@ L0:
     ' Dortador's mods
     Private Sub chkDortadorRockinCriticals_MouseUp(ByVal sender As Object, _
             ByVal e As System.Windows.Forms.MouseEventArgs) _
-            Handles chkDortadorRockinCriticals.MouseUp
+            Handles chkBmanRockinCriticals.MouseUp
 
         ' Toggles rockin criticals. Only "1.10 IT" and "1.08" are accepted. Every other version,
         ' including ones the other mods support, gets the unsupported-version message.
@@ -792,7 +792,7 @@ L0:
     End Sub
 
     ' Dortador's mods
-    Private Sub chkDortadorRemoveBrokenItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkDortadorRemoveBrokenItems.MouseUp
+    Private Sub chkDortadorRemoveBrokenItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRemoveBrokenItems.MouseUp
 
         ' Toggles removing broken items at one offset. "1.30" and "1.20" share the offset &H1A55F,
         ' and every version uses the same two-byte pair.
@@ -863,7 +863,7 @@ L0:
     ' Dortador's mods
     Private Sub chkDortadorShowPetDamage_MouseUp( _
             ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
-            Handles chkDortadorShowPetDamage.MouseUp
+            Handles chkBmanShowPetDamage.MouseUp
 
         ' Toggles pet damage at one offset. When Patcher returns 1 and Show All Damage is
         ' unchecked, that mod is checked and its handler is run. The Show All Damage handler does
@@ -942,7 +942,7 @@ L0:
 
             ' This Checked guard keeps the Show All Damage handler from running again when that
             ' mod is already checked.
-            If chkDortadorShowDamage.Checked = False Then
+            If chkBmanShowDamage.Checked = False Then
 
                 MsgBox("In order for this mod to work, you must have the " & _
                             "'Show Criticals' option in-game enabled, and have " & _
@@ -953,7 +953,7 @@ L0:
                 ' Checked is set in code first, which does not raise MouseUp. The handler is then
                 ' called directly so that its Patcher call runs. It may show its own 'Show
                 ' Criticals' reminder if that call returns 1.
-                chkDortadorShowDamage.Checked = True
+                chkBmanShowDamage.Checked = True
                 chkDortadorShowDamage_MouseUp(Me, e)
 
             End If
@@ -963,6 +963,140 @@ L0:
 ' handler refreshes the form as well.
 L0:
         tmrRefresh_Tick(Me, e)
+
+    End Sub
+
+    ' Dortador's mods (Immortal Throne only)
+    Private Sub chkBmanShowHidden_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanShowHidden.MouseUp
+
+        ToggleMod("\Game.dll", VersionOffset("1.10 IT", "&HA8D03"), "FF502C6A", "5858906A", e)
+
+    End Sub
+
+    ' Dortador's mods (Immortal Throne only)
+    Private Sub chkBmanShowItemsToggle_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanShowItemsToggle.MouseUp
+
+        ToggleMod("\Tqit.exe", VersionOffset("1.10 IT", "&HB8D17"), "83E82053", "53B3012A", e)
+
+    End Sub
+
+    ' Dortador's mods (Immortal Throne only)
+    Private Sub chkBmanRemoveUncommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRemoveUncommonItems.MouseUp
+
+        ToggleMod("\Game.dll", VersionOffset("1.10 IT", "&HAFF0D"), "8BF1FF76", "E95D2DF5", e)
+
+    End Sub
+
+    ' Dortador's mods (Immortal Throne only)
+    Private Sub chkBmanRemoveCommonItems_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanRemoveCommonItems.MouseUp
+
+        ToggleMod("\Game.dll", VersionOffset("1.10 IT", "&HAF423"), "8B4E7003", "E96700FA", e)
+
+    End Sub
+
+    ' Dortador's mods (Immortal Throne only)
+    Private Sub chkBmanNoArtifactIngredients_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanNoArtifactIngredients.MouseUp
+
+        ToggleMod("\Game.dll", VersionOffset("1.10 IT", "&H187E47"), "74335375", "74395375", e)
+
+    End Sub
+
+    ' Dortador's mods (Immortal Throne only) - a value, not a toggle: the multiplier as a Short,
+    ' original -4019
+    Private Sub chkBmanUniqueChanceMultiplier_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkBmanUniqueChanceMultiplier.MouseUp
+
+        SetValueMod(chkBmanUniqueChanceMultiplier, "\Game.dll", VersionOffset("1.10 IT", "&H4F480"), 2, -4019, _
+                    "Please enter the multiplier for the chance of monsters dropping unique items", 2, 30000, e)
+
+    End Sub
+
+    Private Sub lblBmanPotionStacking_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanPotionStacking.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Lets potions stack in your inventory.", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanRelicsInUniques_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanRelicsInUniques.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Lets relics and charms be added to unique items.", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanRelicsInAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanRelicsInAll.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Lets relics and charms be added to items of every tier.", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanRelicsAreRelative_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanRelicsAreRelative.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Makes relics relative to the items they are added to.", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanShowDamage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanShowDamage.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Shows the damage of every hit, not only of criticals.  (The 'Show Criticals' option in-game must be active.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanShowPetDamage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanShowPetDamage.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Shows the damage your pets deal.  (Needs Dortador's 'Show All Damage' mod and the 'Show Criticals' option in-game.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanFlyingBodies_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanFlyingBodies.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Sends the bodies of slain monsters flying.", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanRockinCriticals_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanRockinCriticals.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Gives critical hits a stronger effect.  (1.08 and Immortal Throne only.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanRemoveBrokenItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanRemoveBrokenItems.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Stops broken items from dropping.", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanShowHidden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanShowHidden.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Shows the game's hidden text.  (Immortal Throne only.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanShowItemsToggle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanShowItemsToggle.Click
+
+        MsgBox("Mod Type: Executable" & vbNewLine & "Description: Lets Ctrl+F11 toggle showing the items on the ground.  (Immortal Throne only.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanUniqueChanceMultiplier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanUniqueChanceMultiplier.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Multiplies the chance of monsters dropping unique items by the entered value.  (Immortal Throne only.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanRemoveUncommonItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanRemoveUncommonItems.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Stops uncommon items from dropping.  (Immortal Throne only.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanRemoveCommonItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanRemoveCommonItems.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Stops common items from dropping.  (Immortal Throne only.)", MsgBoxStyle.Information, "Mod Information")
+
+    End Sub
+
+    Private Sub lblBmanNoArtifactIngredients_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBmanNoArtifactIngredients.Click
+
+        MsgBox("Mod Type: DLL" & vbNewLine & "Description: Lets artifacts be created without their ingredients.  (Immortal Throne only.)", MsgBoxStyle.Information, "Mod Information")
 
     End Sub
 

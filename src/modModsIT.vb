@@ -106,8 +106,8 @@ Module modModsIT
                     ' In Binary mode, the third argument of FilePut is a 1-based byte position in
                     ' the file. The two writes therefore target consecutive positions starting at
                     ' 514688, and they go to the file on disk rather than through objStream.
-                    FilePut(handle, 116, 514688)
-                    FilePut(handle, 4, 514689)
+                    FilePut(handle, CByte(116), 514688)
+                    FilePut(handle, CByte(4), 514689)
                     ' Releases the file number taken from FreeFile.
                     FileClose(handle)
 

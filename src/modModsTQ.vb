@@ -89,8 +89,8 @@ Module modModsTQ
                     ' Two values are written, one at the probe offset and one at the next
                     ' position. The same pair of offsets appears in the 1.20 branch below, shifted
                     ' to that version's probe offset.
-                    FilePut(intFile, &H74, &H76764)
-                    FilePut(intFile, &H4, &H76765)
+                    FilePut(intFile, CByte(&H74), &H76764)
+                    FilePut(intFile, CByte(&H4), &H76765)
                     ' Wraps the file number in a one-element array so FileClose releases only the
                     ' handle opened above.
                     ReDim ByteArray(0)
@@ -103,8 +103,8 @@ Module modModsTQ
                     intFile = FreeFile()
                     FileOpen(intFile, Application.StartupPath & "\game.dll", OpenMode.Binary)
                     MsgBox("An outdated version of the 'Ignore Item Requirements' mod was found, removing!", MsgBoxStyle.Exclamation, "Outdated Mod!")
-                    FilePut(intFile, &H74, &H76710)
-                    FilePut(intFile, &H4, &H76711)
+                    FilePut(intFile, CByte(&H74), &H76710)
+                    FilePut(intFile, CByte(&H4), &H76711)
                     ReDim ByteArray(0)
                     ByteArray(0) = intFile
                     FileClose(ByteArray)
