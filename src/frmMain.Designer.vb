@@ -991,7 +991,7 @@ Partial Class frmMain
         Me.lblD2DNotation.Name = "lblD2DNotation"
         Me.lblD2DNotation.Size = New System.Drawing.Size(448, 13)
         Me.lblD2DNotation.TabIndex = 80
-        Me.lblD2DNotation.Text = "(D2D) = the Direct2Drive release of Immortal Throne was found."
+        Me.lblD2DNotation.Text = "(D2D) beside the version marks the Direct2Drive release of Immortal Throne."
         '
         'lblD2DNotation2
         '
