@@ -119,6 +119,7 @@ TheEnd:
 		Return strRetValue
 ErrorCatch:
 		strRetValue = -1
+		FileClose(bytFileNumber, bytFileNumber2)
 		ErrorEvent(Err.Number, Err.Description, Err.Source, "(FixCaravanFiles() Error)")
 		GoTo TheEnd
 	End Function

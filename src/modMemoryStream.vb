@@ -11,7 +11,7 @@ Module modMemoryStream
 		Dim objFS As FileStream = Nothing
 		Dim intReadCount As Integer
 		Try
-			objFS = New FileStream(strFile, FileMode.Open)
+			objFS = New FileStream(strFile, FileMode.Open, FileAccess.Read)
 			objMemoryStream = New MemoryStream
 			Dim buffer(0 To 256) As Byte
 			intReadCount = objFS.Read(buffer, 0, 256)

@@ -12,8 +12,9 @@ Module modModsIT
     ''' <summary>
     ''' Holds colour values for the one check that reports through IsEnabled: index 0 for the
     ''' unpatched result and index 1 for the patched one. CStr stores them as decimal strings, and
-    ''' CInt turns them back into an Integer before Color.FromArgb reads that Integer as ARGB. Both
-    ''' entries are refilled at the start of every call.
+    ''' CInt turns them back into an Integer before ColorTranslator.FromOle reads it as a system
+    ''' colour (index 0) or a blue-green-red value (index 1). Both entries are refilled at the start
+    ''' of every call.
     ''' </summary>
     Private strColor(1) As String
     ''' <summary>
@@ -560,7 +561,7 @@ Module modModsIT
                     ' status also indexes strColor: 1 gives the ticked state with strColor(1), and
                     ' 0 gives the unticked state with strColor(0). The If above keeps the index
                     ' within the array's range of 0 to 1.
-                    frmMain.chkBmanRemoveBrokenItems.ForeColor = Color.FromArgb(CInt(strColor(status)))
+                    frmMain.chkBmanRemoveBrokenItems.ForeColor = ColorTranslator.FromOle(CInt(strColor(status)))
                 Else
                     frmMain.chkBmanRemoveBrokenItems.Enabled = False
                     frmMain.chkBmanRemoveBrokenItems.Checked = False

@@ -63,10 +63,12 @@ Module modPatcher
 
         Dim intEnabled As Integer
         Dim intFF As Integer
+        Dim blnOpened As Boolean
         intFF = FreeFile()
 
         '   open file
         FileOpen(intFF, CleanStr(strFile), OpenMode.Binary)
+        blnOpened = True
 
         '   work methodically through all given input and output results
         Dim Add As String, lngOffset As Long
@@ -167,31 +169,33 @@ end_Patcher:
         End If
 
         ' The handle may still be open from the failed write, so it is closed and the file is
-        ' reopened before the originals are rewritten.
-        FileClose(intFF)
-        intFF = FreeFile() + 1
-        FileOpen(intFF, CleanStr(strFile), OpenMode.Binary)
+        ' reopened before the originals are rewritten. A file that never opened was not written.
+        If blnOpened Then
+            FileClose(intFF)
+            intFF = FreeFile() + 1
+            FileOpen(intFF, CleanStr(strFile), OpenMode.Binary)
 
-        '   fix original values
-        For I = 0 To UBound(strAddress) Step 1
-            J = 1
-            ' Every entry is reverted, whether or not it was written, so a partly applied patch is
-            ' fully undone.
-            For lngOffset = CLng(strAddress(I)) To CLng(CLng(strAddress(I)) + Len(strOriginal(I)) / 2 - 1)
-                FilePut(intFF, CByte("&H" & Mid(strOriginal(I), J, 2)), lngOffset)
-                J += 2
-            Next lngOffset
-        Next I
+            '   fix original values
+            For I = 0 To UBound(strAddress) Step 1
+                ' Entries with an empty address were skipped, so there is nothing to revert.
+                If strAddress(I) = "" Then Continue For
+                J = 1
+                ' Every entry is reverted, whether or not it was written, so a partly applied
+                ' patch is fully undone.
+                For lngOffset = CLng(strAddress(I)) To CLng(CLng(strAddress(I)) + Len(strOriginal(I)) / 2 - 1)
+                    FilePut(intFF, CByte("&H" & Mid(strOriginal(I), J, 2)), lngOffset)
+                    J += 2
+                Next lngOffset
+            Next I
 
-        '   close file
-        FileClose(intFF)
-
-        '   Define the error #
-        Patcher = Err.Number
+            '   close file
+            FileClose(intFF)
+        End If
 
         '   finish function
         frmMain.tmrRefresh.Enabled = True
-        ' Returns Err.Number, which is 0 after an IsEnabled abort that raised no runtime error.
+        ' Returns the error number kept at err_Patcher (CleanStr above clears Err), or 0 after an
+        ' IsEnabled abort.
         Exit Function
 
     End Function
@@ -241,8 +245,8 @@ end_Patcher:
 
 err_IsEnabled:
         ErrorEvent(Err.Number, Err.Description, Err.Source, "Patcher (IsEnabled) Error")
-        ' intResult is never assigned, so this path returns 0.
-        Return intResult
+        ' An entry that cannot be read holds neither value.
+        Return CInt(-1)
 
     End Function
 

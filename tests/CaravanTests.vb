@@ -48,7 +48,7 @@ Public Class FileTests
                 Try
                     WriteCaravan(SaveData & "\Main\_Hero\winsys.dxb", "C:\Old\Main\_Hero\winsys.dxb")
                     Directory.CreateDirectory(SaveData & "\Main\_NoCaravan")
-                    Directory.CreateDirectory(SaveData & "\User")
+                    ' No User folder: players without custom-map characters have none.
                     WriteCaravan(SaveData & "\Sys\winsys.dxb", "C:\Old\SaveData\Sys\winsys.dxb")
                     Click(Window.cmdFixAllCF)
                     Assert.StartsWith("This feature will search for all caravan files", Messages(0))

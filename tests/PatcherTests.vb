@@ -1,3 +1,5 @@
+Imports System.Linq
+
 ''' <summary>Patcher's rules, on a file of the tests' folder.</summary>
 Public Class PatcherTests
 
@@ -35,6 +37,30 @@ Public Class PatcherTests
                 Assert.Equal(0L, Patch({"&H1", "&H3"}, {"1122", "33"}, {"9999", "EB"}))
                 Assert.Equal("11223344", Bytes("Patch.bin", 1, 4))
                 Assert.Equal({"Patch was unsuccessful."}, Messages.ToArray())
+                ' An entry with an empty address is skipped on the way back too.
+                Put("Patch.bin", 1, "55")
+                Assert.Equal(0L, Patch({"&H1", ""}, {"11", "00"}, {"99", "00"}))
+                Assert.Equal("11223344", Bytes("Patch.bin", 1, 4))
+                ' An offset past the end of the file holds neither value, so nothing is patched.
+                Assert.Equal(0L, Patch({"&H9"}, {"11"}, {"99"}))
+                Assert.Equal("Patch was unsuccessful.", Messages.Last())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ErrorsAreReportedWithTheirNumber()
+        Run(Sub()
+                File.WriteAllBytes(Path.Combine(Folder, "Patch.bin"), {&H11, &H22, &H33, &H44})
+                ' Wildcards that are not in threes fail after the write, and the original goes back.
+                Assert.Equal(9L, Patcher(Path.Combine(Folder, "Patch.bin"), {"&H1"}, {"11"}, {"99"}, {"&H2", "5"}, -1))
+                Assert.Equal("11223344", Bytes("Patch.bin", 1, 4))
+                ' A file that is in use can't be opened at all.
+                Using Stream As New FileStream(Path.Combine(Folder, "Patch.bin"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                    Assert.NotEqual(0L, Patch({"&H1"}, {"11"}, {"99"}))
+                End Using
+                Assert.Equal("11223344", Bytes("Patch.bin", 1, 4))
+                Assert.True(Window.tmrRefresh.Enabled)
+                Assert.Equal(2, Messages.Where(Function(Text) Text.StartsWith("An error occurred while attempting to patch")).Count())
             End Sub)
     End Sub
 
