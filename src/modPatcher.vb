@@ -170,28 +170,28 @@ end_Patcher:
 
         ' The handle may still be open from the failed write, so it is closed and the file is
         ' reopened before the originals are rewritten. A file that never opened was not written.
-        If blnOpened Then
-            FileClose(intFF)
-            intFF = FreeFile() + 1
-            FileOpen(intFF, CleanStr(strFile), OpenMode.Binary)
+        If Not blnOpened Then GoTo finish_Patcher
+        FileClose(intFF)
+        intFF = FreeFile() + 1
+        FileOpen(intFF, CleanStr(strFile), OpenMode.Binary)
 
-            '   fix original values
-            For I = 0 To UBound(strAddress) Step 1
-                ' Entries with an empty address were skipped, so there is nothing to revert.
-                If strAddress(I) = "" Then Continue For
-                J = 1
-                ' Every entry is reverted, whether or not it was written, so a partly applied
-                ' patch is fully undone.
-                For lngOffset = CLng(strAddress(I)) To CLng(CLng(strAddress(I)) + Len(strOriginal(I)) / 2 - 1)
-                    FilePut(intFF, CByte("&H" & Mid(strOriginal(I), J, 2)), lngOffset)
-                    J += 2
-                Next lngOffset
-            Next I
+        '   fix original values
+        For I = 0 To UBound(strAddress) Step 1
+            ' Entries with an empty address were skipped, so there is nothing to revert.
+            If strAddress(I) = "" Then Continue For
+            J = 1
+            ' Every entry is reverted, whether or not it was written, so a partly applied patch is
+            ' fully undone.
+            For lngOffset = CLng(strAddress(I)) To CLng(CLng(strAddress(I)) + Len(strOriginal(I)) / 2 - 1)
+                FilePut(intFF, CByte("&H" & Mid(strOriginal(I), J, 2)), lngOffset)
+                J += 2
+            Next lngOffset
+        Next I
 
-            '   close file
-            FileClose(intFF)
-        End If
+        '   close file
+        FileClose(intFF)
 
+finish_Patcher:
         '   finish function
         frmMain.tmrRefresh.Enabled = True
         ' Returns the error number kept at err_Patcher (CleanStr above clears Err), or 0 after an
