@@ -212,7 +212,7 @@ finish_Patcher:
         On Error GoTo err_IsEnabled
 
         '   chunk out line modified for comparison
-        Dim intResult, y As Integer
+        Dim y As Integer
         Dim Byte1, Byte2, Byte3 As Byte
         Dim lngOffset As Long
 
