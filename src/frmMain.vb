@@ -55,9 +55,9 @@ Partial Public Class frmMain
         ' Game.dll at fixed positions when a check byte matches. For every supported version, the
         ' two offsets and their byte strings are then passed to Patcher.
         Dim bytCheck As Byte                ' Byte read from the file
-        ' A run-time error jumps to L0, which refreshes the form and turns the timer back on, even
-        ' when the failure came after the timer was switched off.
-        On Error GoTo L0
+        ' A run-time error jumps to myError, which refreshes the form and turns the timer back on,
+        ' even when the failure came after the timer was switched off.
+        On Error GoTo myError
 
         ' bytAsm holds the six bytes written at positions 695467 to 695472, and bytOld holds the
         ' three written at 695556 to 695558. The ReDim statements below size them to exactly those
@@ -126,7 +126,7 @@ Partial Public Class frmMain
 
         Else
             ' Reached when the combo text matches none of the listed versions. The handler returns
-            ' here without calling Patcher and without the refresh at L0.
+            ' here without calling Patcher and without the refresh at myError.
             MsgBox("Your game version has not been set or you are using an " & _
                     "unsupported version, please make sure you have the" & _
                     " correct version selected for this game.", _
@@ -220,7 +220,7 @@ Partial Public Class frmMain
                     stringOldPatches, stringOldIT, Nothing, -1)
 
 ' Also reached after a normal finish, so the form is always refreshed.
-L0:
+myError:
         tmrRefresh_Tick(Me, e)
         ' Turns the timer back on here too, because an error could have skipped the re-enable
         ' after FileClose.
@@ -235,8 +235,8 @@ L0:
 
         ' Toggles relics in uniques. The two offsets are five bytes apart in every version (for
         ' example &HAAA49 minus &HAAA44), and every version uses the same byte strings. Errors go
-        ' to L0, which only refreshes the form.
-        On Error GoTo L0
+        ' to myError, which only refreshes the form.
+        On Error GoTo myError
 
         Dim stringOffsets(1) As String
         Dim stringOldPatches(1) As String
@@ -307,7 +307,7 @@ L0:
                     stringOldPatches, stringOldIT, Nothing, -1)
 
 ' Refreshes the form after Patcher returns or after an error.
-L0:
+myError:
         tmrRefresh_Tick(Me, e)
 
     End Sub
@@ -320,7 +320,7 @@ L0:
         ' Toggles showing all damage at three offsets. Patcher's result decides a follow-up: 1
         ' shows a reminder about the in-game 'Show Criticals' option, and 2, while pet damage is
         ' still checked, turns pet damage off too.
-        On Error GoTo L1
+        On Error GoTo myError
 
         Dim stringOffsets(2) As String
         Dim stringOldPatches(2) As String
@@ -444,7 +444,7 @@ L0:
 
 ' Reached after success or after any run-time error, and refreshes the form through the timer
 ' handler.
-L1:
+myError:
         tmrRefresh_Tick(Me, e)
 
     End Sub
@@ -457,7 +457,7 @@ L1:
         ' Toggles flying bodies at one offset. Unlike the other handlers, both byte strings vary
         ' by version, so the version is tested three times: once for the offset and once in each
         ' Select Case.
-        On Error GoTo L0
+        On Error GoTo myError
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
@@ -552,7 +552,7 @@ L1:
                         stringOldPatches, stringOldIT, Nothing, -1)
 
 ' Refreshes the form after Patcher returns or after an error.
-L0:
+myError:
         tmrRefresh_Tick(Me, e)
 
     End Sub
@@ -564,7 +564,7 @@ L0:
 
         ' Toggles relative relics at a single version-dependent offset. All versions share one
         ' two-byte pair of strings.
-        On Error GoTo L0
+        On Error GoTo myError
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
@@ -621,7 +621,7 @@ L0:
         ' Patch the game!
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringOldIT, Nothing, -1)
 
-L0:
+myError:
         ' Same refresh step as the other handlers.
         tmrRefresh_Tick(Me, e)
 
@@ -633,7 +633,7 @@ L0:
         ' Toggles relics in all items at two offsets that are five bytes apart in every version
         ' (for example &HAA724 minus &HAA71F). Like the relics-in-uniques handler, but with a
         ' three-byte pair at the first offset and a two-byte pair at the second.
-        On Error GoTo L0
+        On Error GoTo myError
 
         Dim stringOffsets(1) As String
         Dim stringOldPatches(1) As String
@@ -701,7 +701,7 @@ L0:
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, _
                         stringOldPatches, stringOldIT, Nothing, -1)
 
-L0:
+myError:
         tmrRefresh_Tick(Me, e)
 
     End Sub
@@ -713,7 +713,7 @@ L0:
 
         ' Toggles rockin criticals. Only "1.10 IT" and "1.08" are accepted. Every other version,
         ' including ones the other mods support, gets the unsupported-version message.
-        On Error GoTo L0
+        On Error GoTo myError
 
         ' Sized for five positions because "1.08" uses five. "1.10 IT" fills only indexes 0 to 2,
         ' leaving indexes 3 and 4 as Nothing in all three arrays.
@@ -786,7 +786,7 @@ L0:
         ' Patch the game!
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringOldIT, Nothing, -1)
 
-L0:
+myError:
         tmrRefresh_Tick(Me, e)
 
     End Sub
@@ -796,7 +796,7 @@ L0:
 
         ' Toggles removing broken items at one offset. "1.30" and "1.20" share the offset &H1A55F,
         ' and every version uses the same two-byte pair.
-        On Error GoTo L0
+        On Error GoTo myError
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
@@ -854,7 +854,7 @@ L0:
         ' Patch the game!
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringOldIT, Nothing, -1)
 
-L0:
+myError:
         ' Refreshes the form after Patcher returns or after an error.
         tmrRefresh_Tick(Me, e)
 
@@ -868,7 +868,7 @@ L0:
         ' Toggles pet damage at one offset. When Patcher returns 1 and Show All Damage is
         ' unchecked, that mod is checked and its handler is run. The Show All Damage handler does
         ' the reverse on a result of 2.
-        On Error GoTo L0
+        On Error GoTo myError
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
@@ -961,7 +961,7 @@ L0:
 
 ' After the nested call to the Show All Damage handler, the refresh runs twice, because that
 ' handler refreshes the form as well.
-L0:
+myError:
         tmrRefresh_Tick(Me, e)
 
     End Sub
