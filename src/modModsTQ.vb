@@ -19,13 +19,13 @@ Module modModsTQ
     ''' </summary>
     Public Sub CheckTQMods() 'Verify if the mods are enabled (Changes checkbox state)
         ' Any runtime error from this point, including a failed copy, open or read, jumps straight
-        ' to Error_Renamed. Every check after the failing one is skipped, and those controls keep
+        ' to errHandle. Every check after the failing one is skipped, and those controls keep
         ' whatever state they already had.
-        On Error GoTo Error_Renamed
+        On Error GoTo errHandle
         Dim bByte As Byte
         ' One stream is shared by all three files. OpenFile fills it from the file in turn, and
         ' every GetByte, GetInteger and GetSingle call reads from it instead of from disk.
-        Dim [sByte] As MemoryStream = New MemoryStream
+        Dim objStream As MemoryStream = New MemoryStream
         Dim itm As Integer
         Dim intFile As Integer
         ' Exists only so a single file number can be handed to FileClose, whose parameter is an
@@ -69,18 +69,18 @@ Module modModsTQ
         ' selected. If either condition fails, every game.dll checkbox keeps its previous Checked,
         ' Enabled and colour state untouched.
         If Exists(Application.StartupPath & "\game.dll") And frmMain.cboVersion.Text <> "N/A" Then
-            ' Fills [sByte] from game.dll. All the checks in this block read from that in-memory
+            ' Fills objStream from game.dll. All the checks in this block read from that in-memory
             ' copy until it is closed at the end of the block.
-            OpenFile(Application.StartupPath & "\game.dll", [sByte])
+            OpenFile(Application.StartupPath & "\game.dll", objStream)
 
             ' Only versions 1.30 and 1.20 are probed for the older form of the Ignore Item
             ' Requirements change. When the byte at the version's probe offset equals 235, the
             ' user is warned and the file is rewritten on disk.
             If frmMain.cboVersion.Text = "1.30" Then
-                bByte = GetByte(&H76764, [sByte])
+                bByte = GetByte(&H76764, objStream)
                 If bByte = 235 Then
                     ' The removal writes to the real file through the legacy file-number API,
-                    ' opened in Binary mode. It does not write into [sByte]. The Ignore Item
+                    ' opened in Binary mode. It does not write into objStream. The Ignore Item
                     ' Requirements check below therefore still reads the bytes that were loaded
                     ' before this write.
                     intFile = FreeFile()
@@ -98,7 +98,7 @@ Module modModsTQ
                     FileClose(ByteArray)
                 End If
             ElseIf frmMain.cboVersion.Text = "1.20" Then
-                bByte = GetByte(&H76710, [sByte])
+                bByte = GetByte(&H76710, objStream)
                 If bByte = 235 Then
                     intFile = FreeFile()
                     FileOpen(intFile, Application.StartupPath & "\game.dll", OpenMode.Binary)
@@ -145,7 +145,7 @@ Module modModsTQ
             ' Runs only when a known version supplied an offset. Zero cannot be reached by any of
             ' the offsets listed above.
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
 
                 ' A single byte decides one of three states. 144 means the tweak is present
                 ' (ticked, blue), 125 means the file is unchanged (unticked, black), and anything
@@ -194,7 +194,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
 
                 ' Same three-state rule as above. Here the unpatched marker is 217, while the
                 ' patched marker 144 is shared with the previous check.
@@ -238,7 +238,7 @@ Module modModsTQ
                 frmMain.chkSSRemoveSkillCooldown.Enabled = False
             End If
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' Same three states again. 144 means patched, 232 means original, and any other
                 ' byte disables the Remove Skill Cooldown box.
                 If bByte = 144 Then
@@ -281,7 +281,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' This tweak uses different markers from the previous three. 235 means applied and
                 ' 116 means original, the same pair that Undo Mastery Anytime checks in Titan
                 ' Quest.exe.
@@ -330,7 +330,7 @@ Module modModsTQ
                 ' From here on, several tweaks compare a whole Integer read at the offset rather
                 ' than a single byte. An exact match is needed, so one changed byte within the
                 ' read makes the value unknown.
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' -1869574000 is the applied value shared by Money Never Goes Down, both Unlimited
                 ' checks, Potion Stacking, Show Damage and Show Pet Damage. Only the unpatched
                 ' value differs between those tweaks.
@@ -374,7 +374,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' Uses the shared applied value. 69493976 marks the original file, and any other
                 ' Integer disables the Unlimited Health box.
                 If itm = -1869574000 Then
@@ -417,7 +417,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
 
                 ' Shares the applied value with the Health check just above. Its original value,
                 ' 69485785, differs from the Health one, 69493976, so each tweak is recognised on
@@ -462,7 +462,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' Potion Stacking uses the shared applied value. Its original value is 58230409.
                 If itm = -1869574000 Then
                     frmMain.chkBmanPotionStacking.Checked = True
@@ -505,7 +505,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' Unlike the other checks, both the applied and the original values depend on the
                 ' version, so each value is paired with its version text. For example, on 1.01
                 ' only 269949600 ticks the box, even though 269953440 ticks it on 1.08, 1.20 and
@@ -552,7 +552,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' Shared applied value again. 28149007 marks the original file for Show Damage.
                 If itm = -1869574000 Then
                     frmMain.chkBmanShowDamage.Checked = True
@@ -585,7 +585,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
 
                 ' Its own pair of values: 18489065 means applied and 1365986701 means original.
                 If itm = 18489065 Then
@@ -628,7 +628,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' Both values are negative Integers: -125595504 means applied and -125627788 means
                 ' original. Any other read disables Relics Create Uniques.
                 If itm = -125595504 Then
@@ -671,7 +671,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' Same shape as the previous check, but with its own values: -342883920 means
                 ' applied and -339700465 means original.
                 If itm = -342883920 Then
@@ -714,7 +714,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' Single-byte check. 179 means applied and 50 means original.
                 If bByte = 179 Then
                     frmMain.chkBmanRelicsAreRelative.Checked = True
@@ -757,7 +757,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' As with Money Never Goes Down, 1.30 and 1.20 share one offset. 1301123216 means
                 ' applied and 1301088372 means original.
                 If itm = 1301123216 Then
@@ -800,7 +800,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' Shared applied value. The original value is 9602319.
                 If itm = -1869574000 Then
                     frmMain.chkBmanShowPetDamage.Checked = True
@@ -836,7 +836,7 @@ Module modModsTQ
             End If
 
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' Any byte from 1 to 250 counts as an applied multiplier, 0 means unchanged, and
                 ' 251 to 255 fall through to the disabled state. For example, a byte of 3 ticks
                 ' the box and shows "Experience Multiplier X3".
@@ -844,7 +844,7 @@ Module modModsTQ
                     frmMain.chkRavenExperienceMultiplier.Checked = True
                     frmMain.chkRavenExperienceMultiplier.Enabled = True
                     frmMain.chkRavenExperienceMultiplier.ForeColor = Color.Blue
-                    frmMain.chkRavenExperienceMultiplier.Text = "Experience Multiplier X" & CStr(bByte)
+                    frmMain.chkRavenExperienceMultiplier.Text = "Experience Multiplier X" & bByte
                 ElseIf bByte = 0 Then
                     frmMain.chkRavenExperienceMultiplier.Checked = False
                     frmMain.chkRavenExperienceMultiplier.Enabled = True
@@ -873,7 +873,7 @@ Module modModsTQ
                 frmMain.chkRavenStatsPerLevel.Enabled = False
             End If
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' Same 1 to 250 rule as the Experience Multiplier. For example, a byte of 5 shows
                 ' "Stat Points Gained Per Level Is 5", 0 means unchanged, and larger bytes disable
                 ' the box.
@@ -881,7 +881,7 @@ Module modModsTQ
                     frmMain.chkRavenStatsPerLevel.Checked = True
                     frmMain.chkRavenStatsPerLevel.Enabled = True
                     frmMain.chkRavenStatsPerLevel.ForeColor = Color.Blue
-                    frmMain.chkRavenStatsPerLevel.Text = "Stat Points Gained Per Level Is " & CStr(bByte)
+                    frmMain.chkRavenStatsPerLevel.Text = "Stat Points Gained Per Level Is " & bByte
                 ElseIf bByte = 0 Then
                     frmMain.chkRavenStatsPerLevel.Checked = False
                     frmMain.chkRavenStatsPerLevel.Enabled = True
@@ -908,14 +908,14 @@ Module modModsTQ
                 frmMain.chkRavenSkillsPerLevel.Enabled = False
             End If
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' Same 1 to 250 rule, read from the offset ten bytes past the stat-points one in
                 ' each version.
                 If bByte >= 1 And bByte <= 250 Then
                     frmMain.chkRavenSkillsPerLevel.Checked = True
                     frmMain.chkRavenSkillsPerLevel.Enabled = True
                     frmMain.chkRavenSkillsPerLevel.ForeColor = Color.Blue
-                    frmMain.chkRavenSkillsPerLevel.Text = "Skill Points Gained Per Level Is " & CStr(bByte)
+                    frmMain.chkRavenSkillsPerLevel.Text = "Skill Points Gained Per Level Is " & bByte
                 ElseIf bByte = 0 Then
                     frmMain.chkRavenSkillsPerLevel.Checked = False
                     frmMain.chkRavenSkillsPerLevel.Enabled = True
@@ -942,7 +942,7 @@ Module modModsTQ
                 frmMain.chkRavenChanceMultiplier.Enabled = False
             End If
             If lngPos <> 0 Then
-                itm = GetInteger(lngPos, [sByte])
+                itm = GetInteger(lngPos, objStream)
                 ' The value must be a nonzero multiple of 50. Mod keeps the sign of the dividend,
                 ' so negative multiples such as -50 also pass, which gives 1 + (-50 / 50) = 0.
                 If itm <> 0 And itm Mod 50 = 0 Then
@@ -988,14 +988,14 @@ Module modModsTQ
                 frmMain.chkRavenChestItems.Enabled = False
             End If
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' Every nonzero byte is treated as applied. For example, a byte of 5 ticks the
                 ' box, labels it "Increase Chest Items +5" and stores 5 in Tag.
                 If bByte <> 0 Then
                     frmMain.chkRavenChestItems.Checked = True
                     frmMain.chkRavenChestItems.Enabled = True
                     frmMain.chkRavenChestItems.ForeColor = Color.Blue
-                    frmMain.chkRavenChestItems.Text = "Increase Chest Items +" & CStr(bByte)
+                    frmMain.chkRavenChestItems.Text = "Increase Chest Items +" & bByte
                     frmMain.chkRavenChestItems.Tag = bByte
                 ElseIf bByte = 0 Then
                     frmMain.chkRavenChestItems.Checked = False
@@ -1036,7 +1036,7 @@ Module modModsTQ
                 frmMain.chkAGRUNoGoldDrops.Enabled = False
             End If
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' Single-byte check. 144 means applied and 15 means original.
                 If bByte = 144 Then
                     frmMain.chkAGRUNoGoldDrops.Checked = True
@@ -1053,14 +1053,14 @@ Module modModsTQ
                 End If
             End If
 
-            ' Ends use of the game.dll copy before [sByte] is reused for engine.dll below.
-            [sByte].Close()
+            ' Ends use of the game.dll copy before objStream is reused for engine.dll below.
+            objStream.Close()
         End If
 
         ' engine.dll holds a single tweak. It is gated the same way as the game.dll block, on the
         ' file existing and a concrete version being selected.
         If Exists(Application.StartupPath & "\engine.dll") And frmMain.cboVersion.Text <> "N/A" Then
-            OpenFile(Application.StartupPath & "\engine.dll", [sByte])
+            OpenFile(Application.StartupPath & "\engine.dll", objStream)
 
             lngPos = 0
             If frmMain.cboVersion.Text = "1.30" Then
@@ -1085,7 +1085,7 @@ Module modModsTQ
                 frmMain.chkMaxSoundFreezeTime.Enabled = False
             End If
             If lngPos <> 0 Then
-                bByte = GetByte(lngPos, [sByte])
+                bByte = GetByte(lngPos, objStream)
                 ' 184 at the offset means the time-of-day change is applied and 139 means
                 ' original. The setting itself is stored right after that marker byte.
                 If bByte = 184 Then
@@ -1114,10 +1114,10 @@ Module modModsTQ
                     ' Only a listed version sets lSngPos, so an unlisted one leaves it at zero and
                     ' keeps the existing label.
                     If lSngPos > 0 Then
-                        sngPos = GetSingle(lSngPos, [sByte])
+                        sngPos = GetSingle(lSngPos, objStream)
                         ' The stored Single is shown in the label. For example, a value of 12.5
                         ' becomes "Freeze Time Of Day <12.5>".
-                        frmMain.chkMaxSoundFreezeTime.Text = "Freeze Time Of Day <" & CStr(sngPos) & ">"
+                        frmMain.chkMaxSoundFreezeTime.Text = "Freeze Time Of Day <" & sngPos & ">"
                     End If
                 ElseIf bByte = 139 Then
                     ' In both the original and the unknown state the label is restored. This drops
@@ -1135,7 +1135,7 @@ Module modModsTQ
             End If
 
             'Close File
-            [sByte].Close()
+            objStream.Close()
         End If
 
         ' Both executable tweaks are enabled up front when the file exists and a version is
@@ -1147,7 +1147,7 @@ Module modModsTQ
             ' The file's existence was already checked by the enclosing condition, so this branch
             ' is always taken.
             If Exists(Application.StartupPath & "\Titan Quest.exe") Then
-                OpenFile(Application.StartupPath & "\Titan Quest.exe", [sByte])
+                OpenFile(Application.StartupPath & "\Titan Quest.exe", objStream)
 
                 'Undo Mastery Anytime
                 lngPos = 0
@@ -1166,7 +1166,7 @@ Module modModsTQ
                     frmMain.chkSSUndoMasteryAnytime.Enabled = False
                 End If
                 If lngPos <> 0 Then
-                    bByte = GetByte(lngPos, [sByte])
+                    bByte = GetByte(lngPos, objStream)
                     ' Same markers as Disable Zeus Speech: 235 means applied and 116 means
                     ' original.
                     If bByte = 235 Then
@@ -1197,7 +1197,7 @@ Module modModsTQ
                     frmMain.chkSSPermanentPatchGame.Enabled = False
                 End If
                 If lngPos <> 0 Then
-                    bByte = GetByte(lngPos, [sByte])
+                    bByte = GetByte(lngPos, objStream)
                     ' Here 0 means applied and 4 means original, the reverse of the "zero means
                     ' unchanged" reading used by the multiplier tweaks.
                     If bByte = 0 Then
@@ -1216,7 +1216,7 @@ Module modModsTQ
                 End If
             End If
             'Close File
-            [sByte].Close()
+            objStream.Close()
         Else
             ' Without Titan Quest.exe, or without a chosen version, both executable tweaks are
             ' disabled. Their Checked state is left as it was.
@@ -1228,7 +1228,7 @@ Module modModsTQ
         Exit Sub
 
 ' Reached only through On Error. Any checks left after the failing step are not run.
-Error_Renamed:
+errHandle:
         ' Passes the error number, description and source to ErrorEvent, along with a fixed tag
         ' naming the check routine.
         ErrorEvent(Err.Number, Err.Description, Err.Source, "(CheckMods() Error)")
