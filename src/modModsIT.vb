@@ -554,7 +554,7 @@ Module modModsIT
                 ' CLng and then CStr pass the offset as the decimal string "57742". Only the
                 ' returned status is used: 0 and 1 are the two recognised states, and every other
                 ' value disables the checkbox.
-                status = IsEnabled(-1, CStr(CLng(i)), "7408", "9090", objStream)
+                status = IsEnabled(-1, CStr(i), "7408", "9090", objStream)
                 If status = 1 Or status = 0 Then
                     frmMain.chkBmanRemoveBrokenItems.Enabled = True
                     frmMain.chkBmanRemoveBrokenItems.Checked = (status <> 0)
@@ -621,7 +621,7 @@ Module modModsIT
                     frmMain.chkBmanUniqueChanceMultiplier.Checked = True
                     frmMain.chkBmanUniqueChanceMultiplier.Enabled = True
                     frmMain.chkBmanUniqueChanceMultiplier.ForeColor = Color.Blue
-                    frmMain.chkBmanUniqueChanceMultiplier.Text = "Unique Chance Multiplier X" & CInt(s) & " (Monsters)"
+                    frmMain.chkBmanUniqueChanceMultiplier.Text = "Unique Chance Multiplier X" & s & " (Monsters)"
                 ElseIf s = -4019 Then
                     frmMain.chkBmanUniqueChanceMultiplier.Checked = False
                     frmMain.chkBmanUniqueChanceMultiplier.Enabled = True
@@ -871,13 +871,13 @@ Module modModsIT
                     frmMain.chkRavenChanceMultiplier.Enabled = True
                     frmMain.chkRavenChanceMultiplier.ForeColor = Color.Black
                     frmMain.chkRavenChanceMultiplier.Text = "Unique Chance Multiplier (Chests)"
-                    frmMain.chkRavenChanceMultiplier.Tag = CInt(1)
+                    frmMain.chkRavenChanceMultiplier.Tag = 1
                 Else
                     frmMain.chkRavenChanceMultiplier.Checked = False
                     frmMain.chkRavenChanceMultiplier.Enabled = False
                     frmMain.chkRavenChanceMultiplier.ForeColor = Color.Black
                     frmMain.chkRavenChanceMultiplier.Text = "Unique Chance Multiplier (Chests)"
-                    frmMain.chkRavenChanceMultiplier.Tag = CInt(1)
+                    frmMain.chkRavenChanceMultiplier.Tag = 1
                 End If
             End If
 
@@ -907,13 +907,13 @@ Module modModsIT
                     frmMain.chkRavenChestItems.Enabled = True
                     frmMain.chkRavenChestItems.ForeColor = Color.Black
                     frmMain.chkRavenChestItems.Text = "Increase Chest Items By #"
-                    frmMain.chkRavenChestItems.Tag = CInt(0)
+                    frmMain.chkRavenChestItems.Tag = 0
                 Else
                     frmMain.chkRavenChestItems.Checked = False
                     frmMain.chkRavenChestItems.Enabled = False
                     frmMain.chkRavenChestItems.ForeColor = Color.Black
                     frmMain.chkRavenChestItems.Text = "Increase Chest Items By #"
-                    frmMain.chkRavenChestItems.Tag = CInt(0)
+                    frmMain.chkRavenChestItems.Tag = 0
                 End If
             End If
 

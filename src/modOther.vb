@@ -49,7 +49,7 @@ Friend Module modOther
 
 err_CleanStr:
         ErrorEvent(Err.Number, Err.Description, Err.Source, "(Clean String Error)")
-        Return CStr("")
+        Return ""
 
     End Function
 
@@ -76,11 +76,11 @@ err_CleanStr:
 
         Dim lngReturn As Long
 
-        lngReturn = ShellExecute(frmMain.Handle.ToInt32, "open", strURL, CStr(CLng(0)), CStr(CLng(0)), 1)
+        lngReturn = ShellExecute(frmMain.Handle.ToInt32, "open", strURL, "0", "0", SW_SHOWNORMAL)
 
         ' ShellExecute returns 31 when no application is associated with the link, so the Windows
         ' "Open with" dialog is offered instead.
-        If lngReturn = 31 Then
+        If lngReturn = SE_ERR_NOASSOC Then
             MsgBox("Couldn't load the default web application!")
             Shell("rundll32.exe shell32.dll,OpenAs_RunDLL " & strURL, AppWinStyle.NormalFocus)
         End If
@@ -98,13 +98,13 @@ err_CleanStr:
         Dim strTmp As String
 
         strTmp = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-        If strTmp = "" Then Return CStr("N/A")
+        If strTmp = "" Then Return "N/A"
 
-        Return CStr(strTmp)
+        Return strTmp
 
 err_MyDocuments:
         ErrorEvent(Err.Number, Err.Description, Err.Source, "(MyDocuments() Function Error)")
-        Return CStr(strTmp)
+        Return strTmp
 
     End Function
 
@@ -117,9 +117,9 @@ err_MyDocuments:
         On Error GoTo err_ITSaveData
 
         ' Passes the "N/A" marker on rather than appending the subfolder to it.
-        If MyDocuments() = "N/A" Then Return CStr("N/A")
+        If MyDocuments() = "N/A" Then Return "N/A"
 
-        Return CStr(MyDocuments() & "\My Games\Titan Quest - Immortal Throne\SaveData")
+        Return MyDocuments() & "\My Games\Titan Quest - Immortal Throne\SaveData"
 
 err_ITSaveData:
         ErrorEvent(Err.Number, Err.Description, Err.Source, "(ITSaveData() Function Error)")

@@ -142,7 +142,7 @@ Module modPatcher
         FileClose(intFF)
 
         '   1 = Modified, 2 = Restored
-        Patcher = CLng(1 + intEnabled)
+        Patcher = 1 + intEnabled
 
         '   continue to render alterations
         frmMain.tmrRefresh.Enabled = True
@@ -236,17 +236,17 @@ finish_Patcher:
         End If
 
         If Byte1 = Byte2 Then
-            Return CInt(0)
+            Return 0
         ElseIf Byte1 = Byte3 Then
-            Return CInt(1)
+            Return 1
         End If
 
-        Return CInt(-1)
+        Return -1
 
 err_IsEnabled:
         ErrorEvent(Err.Number, Err.Description, Err.Source, "Patcher (IsEnabled) Error")
         ' An entry that cannot be read holds neither value.
-        Return CInt(-1)
+        Return -1
 
     End Function
 
