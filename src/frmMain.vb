@@ -68,13 +68,13 @@ Partial Public Class frmMain
         Dim intFileNumber As Integer        ' Temp holder for the current file handle #
         Dim lngPos As Long                  ' Current file position
         ' These are parallel arrays: entry n of stringOffsets pairs with entry n of
-        ' stringOldPatches and entry n of stringOldIT when they are passed to Patcher.
+        ' stringOldPatches and entry n of stringNewPatches when they are passed to Patcher.
         Dim stringOffsets(1) As String
         Dim stringOldPatches() As String
-        Dim stringOldIT() As String
+        Dim stringNewPatches() As String
 
         ReDim stringOldPatches(1)
-        ReDim stringOldIT(1)
+        ReDim stringNewPatches(1)
         ReDim bytAsm(5)
         ReDim bytOld(2)
 
@@ -200,8 +200,8 @@ Partial Public Class frmMain
             ' For "1.10 IT", both string arrays hold one byte for the first offset and three bytes
             ' for the second, at two hex characters per byte.
             stringOldPatches(1) = "1BC040"
-            stringOldIT(0) = "EB"
-            stringOldIT(1) = "29C090"
+            stringNewPatches(0) = "EB"
+            stringNewPatches(1) = "29C090"
 
         Else
 
@@ -209,15 +209,15 @@ Partial Public Class frmMain
             stringOldPatches(0) = "898678030000"
             ' Other versions pass six bytes at the first offset ("898678030000" and
             ' "909090909090", twelve hex characters each). At the second offset they keep the same
-            ' stringOldPatches value as "1.10 IT" but use a different stringOldIT value.
+            ' stringOldPatches value as "1.10 IT" but use a different stringNewPatches value.
             stringOldPatches(1) = "1BC040"
-            stringOldIT(0) = "909090909090"
-            stringOldIT(1) = "33C090"
+            stringNewPatches(0) = "909090909090"
+            stringNewPatches(1) = "33C090"
         End If
 
         ' Patch the game!
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, _
-                    stringOldPatches, stringOldIT, Nothing, -1)
+                    stringOldPatches, stringNewPatches, Nothing, -1)
 
 ' Also reached after a normal finish, so the form is always refreshed.
 myError:
@@ -240,7 +240,7 @@ myError:
 
         Dim stringOffsets(1) As String
         Dim stringOldPatches(1) As String
-        Dim stringOldIT(1) As String
+        Dim stringNewPatches(1) As String
 
         ' Set version
         If cboVersion.Text = "1.10 IT" Then
@@ -299,12 +299,12 @@ myError:
         ' Each string in a pair is two bytes (four hex characters) long, the same length as its
         ' partner at the same index.
         stringOldPatches(1) = "740D"
-        stringOldIT(0) = "9090"
-        stringOldIT(1) = "9090"
+        stringNewPatches(0) = "9090"
+        stringNewPatches(1) = "9090"
 
         ' Patch the game!
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, _
-                    stringOldPatches, stringOldIT, Nothing, -1)
+                    stringOldPatches, stringNewPatches, Nothing, -1)
 
 ' Refreshes the form after Patcher returns or after an error.
 myError:
@@ -324,7 +324,7 @@ myError:
 
         Dim stringOffsets(2) As String
         Dim stringOldPatches(2) As String
-        Dim stringOldIT(2) As String
+        Dim stringNewPatches(2) As String
         ' Receives Patcher's return value, which is tested for 1 and 2 below.
         Dim intSuccess As Long
 
@@ -397,9 +397,9 @@ myError:
             stringOldPatches(0) = "0F8537000000"
             stringOldPatches(1) = "4C"
             stringOldPatches(2) = "4C"
-            stringOldIT(0) = "0F85AC010000"
-            stringOldIT(1) = "3C"
-            stringOldIT(2) = "3C"
+            stringNewPatches(0) = "0F85AC010000"
+            stringNewPatches(1) = "3C"
+            stringNewPatches(2) = "3C"
 
         Else
 
@@ -407,16 +407,16 @@ myError:
             stringOldPatches(0) = "0F85AD010000"
             stringOldPatches(1) = "4C"
             stringOldPatches(2) = "4C"
-            stringOldIT(0) = "909090909090"
-            stringOldIT(1) = "3C"
-            stringOldIT(2) = "3C"
+            stringNewPatches(0) = "909090909090"
+            stringNewPatches(1) = "3C"
+            stringNewPatches(2) = "3C"
 
         End If
 
         ' Patch the game!
         intSuccess = Patcher(Application.StartupPath & "\Game.dll", _
                                 stringOffsets, _
-                                stringOldPatches, stringOldIT, _
+                                stringOldPatches, stringNewPatches, _
                                 Nothing, -1)
 
         ' A result of 1 leads only to a reminder message.
@@ -461,7 +461,7 @@ myError:
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
-        Dim stringOldIT(0) As String
+        Dim stringNewPatches(0) As String
 
         ' Set version
         If cboVersion.Text = "1.10 IT" Then
@@ -528,28 +528,28 @@ myError:
                 stringOldPatches(0) = "B00A13"
         End Select
 
-        ' Several versions share a stringOldIT value ("A02917" for "1.30", "1.20" and "1.08")
+        ' Several versions share a stringNewPatches value ("A02917" for "1.30", "1.20" and "1.08")
         ' while their stringOldPatches values differ, so each table must be edited on its own.
         Select Case cboVersion.Text
             Case "1.10 IT"
-                stringOldIT(0) = "20D61A"
+                stringNewPatches(0) = "20D61A"
             Case "1.30"
-                stringOldIT(0) = "A02917"
+                stringNewPatches(0) = "A02917"
             Case "1.20"
-                stringOldIT(0) = "A02917"
+                stringNewPatches(0) = "A02917"
             Case "1.15"
-                stringOldIT(0) = "003217"
+                stringNewPatches(0) = "003217"
             Case "1.11"
-                stringOldIT(0) = "580B17"
+                stringNewPatches(0) = "580B17"
             Case "1.08"
-                stringOldIT(0) = "A02917"
+                stringNewPatches(0) = "A02917"
             Case "1.01"
-                stringOldIT(0) = "A01A17"
+                stringNewPatches(0) = "A01A17"
         End Select
 
         ' Patch the game!
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, _
-                        stringOldPatches, stringOldIT, Nothing, -1)
+                        stringOldPatches, stringNewPatches, Nothing, -1)
 
 ' Refreshes the form after Patcher returns or after an error.
 myError:
@@ -568,7 +568,7 @@ myError:
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
-        Dim stringOldIT(0) As String
+        Dim stringNewPatches(0) As String
 
         ' Set version
         If cboVersion.Text = "1.10 IT" Then
@@ -616,10 +616,10 @@ myError:
 
         ' Initialize values
         stringOldPatches(0) = "32DB"
-        stringOldIT(0) = "B301"
+        stringNewPatches(0) = "B301"
 
         ' Patch the game!
-        Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringOldIT, Nothing, -1)
+        Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringNewPatches, Nothing, -1)
 
 myError:
         ' Same refresh step as the other handlers.
@@ -637,7 +637,7 @@ myError:
 
         Dim stringOffsets(1) As String
         Dim stringOldPatches(1) As String
-        Dim stringOldIT(1) As String
+        Dim stringNewPatches(1) As String
 
         ' Set version
         If cboVersion.Text = "1.10 IT" Then
@@ -694,12 +694,12 @@ myError:
         ' Initialize values
         stringOldPatches(0) = "0F95C0"
         stringOldPatches(1) = "32C0"
-        stringOldIT(0) = "B00190"
-        stringOldIT(1) = "EBF9"
+        stringNewPatches(0) = "B00190"
+        stringNewPatches(1) = "EBF9"
 
         ' Patch the game!
         Patcher(Application.StartupPath & "\Game.dll", stringOffsets, _
-                        stringOldPatches, stringOldIT, Nothing, -1)
+                        stringOldPatches, stringNewPatches, Nothing, -1)
 
 myError:
         tmrRefresh_Tick(Me, e)
@@ -719,7 +719,7 @@ myError:
         ' leaving indexes 3 and 4 as Nothing in all three arrays.
         Dim stringOffsets(4) As String
         Dim stringOldPatches(4) As String
-        Dim stringOldIT(4) As String
+        Dim stringNewPatches(4) As String
 
         ' Set version
         If cboVersion.Text = "1.10 IT" Then
@@ -763,10 +763,10 @@ myError:
             ' (28 hex characters) in both arrays.
             stringOldPatches(1) = "508B0683EC10"
             stringOldPatches(2) = "2D343334393452345B3464346A34"
-            stringOldIT(0) = "C9C350DC1568F40410DFE09E9090762ED9E8D8E9D80D70F404105168010000005151D91C2468F4010000" & _
+            stringNewPatches(0) = "C9C350DC1568F40410DFE09E9090762ED9E8D8E9D80D70F404105168010000005151D91C2468F4010000" & _
                     "518B0DEC2D2E10E874B703008BC8E8309203005958508B0683EC10E9D19AFEFF9090909090295C8FC2F528F03F0000A040"
-            stringOldIT(1) = "E9E764010090"
-            stringOldIT(2) = "1E342F34463452045B0464046A04"
+            stringNewPatches(1) = "E9E764010090"
+            stringNewPatches(2) = "1E342F34463452045B0464046A04"
 
         Else
             stringOldPatches(0) = "8D4D6B518B08"
@@ -774,17 +774,17 @@ myError:
             stringOldPatches(2) = "E6"
             stringOldPatches(3) = "EF"
             stringOldPatches(4) = "08311131"
-            ' The "1.08" stringOldIT(0) is six bytes, the same length as stringOldPatches(0).
-            stringOldIT(0) = "E91E1A010090"
-            stringOldIT(1) = "C9C350DC1518A10410DFE09E90907627D9E8D8E9D80D20A1041051518B0D2C7D2810D91C2468F4010000E8FC8603008BC8E8E055030059588D4D6B518B08E9A1E5FEFF295C8FC2F528F03F0000A040"
-            stringOldIT(2) = "DA"
-            stringOldIT(3) = "EB"
-            stringOldIT(4) = "F3301201"
+            ' The "1.08" stringNewPatches(0) is six bytes, the same length as stringOldPatches(0).
+            stringNewPatches(0) = "E91E1A010090"
+            stringNewPatches(1) = "C9C350DC1518A10410DFE09E90907627D9E8D8E9D80D20A1041051518B0D2C7D2810D91C2468F4010000E8FC8603008BC8E8E055030059588D4D6B518B08E9A1E5FEFF295C8FC2F528F03F0000A040"
+            stringNewPatches(2) = "DA"
+            stringNewPatches(3) = "EB"
+            stringNewPatches(4) = "F3301201"
 
         End If
 
         ' Patch the game!
-        Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringOldIT, Nothing, -1)
+        Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringNewPatches, Nothing, -1)
 
 myError:
         tmrRefresh_Tick(Me, e)
@@ -800,7 +800,7 @@ myError:
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
-        Dim stringOldIT(0) As String
+        Dim stringNewPatches(0) As String
 
         ' Set version
         If cboVersion.Text = "1.10 IT" Then
@@ -849,10 +849,10 @@ myError:
 
         ' Initialize values
         stringOldPatches(0) = "7408"
-        stringOldIT(0) = "9090"
+        stringNewPatches(0) = "9090"
 
         ' Patch the game!
-        Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringOldIT, Nothing, -1)
+        Patcher(Application.StartupPath & "\Game.dll", stringOffsets, stringOldPatches, stringNewPatches, Nothing, -1)
 
 myError:
         ' Refreshes the form after Patcher returns or after an error.
@@ -872,7 +872,7 @@ myError:
 
         Dim stringOffsets(0) As String
         Dim stringOldPatches(0) As String
-        Dim stringOldIT(0) As String
+        Dim stringNewPatches(0) As String
         Dim intSuccess As Long
 
         ' Set version
@@ -925,17 +925,17 @@ myError:
             ' "1.10 IT" changes two bytes here and other versions change six, so the string pair
             ' must switch along with the offset.
             stringOldPatches(0) = "757C"
-            stringOldIT(0) = "9090"
+            stringNewPatches(0) = "9090"
         Else
             stringOldPatches(0) = "0F8592000000"
-            stringOldIT(0) = "909090909090"
+            stringNewPatches(0) = "909090909090"
         End If
 
         ' Patch the game!
         intSuccess = Patcher(Application.StartupPath & "\Game.dll", _
                                         stringOffsets, _
                                         stringOldPatches, _
-                                        stringOldIT, _
+                                        stringNewPatches, _
                                         Nothing, -1)
 
         If intSuccess = 1 Then
