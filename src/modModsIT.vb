@@ -120,8 +120,8 @@ Module modModsIT
             ' Same gate as every block below. Only "1.10 IT" has an offset; for any other selected
             ' version i stays 0, the read is skipped, and the checkbox is only disabled.
             If frmMain.cboVersion.Text = "1.10 IT" Then
-                ' CInt parses a string starting with "&H" as hexadecimal, so this gives 674282.
-                i = CInt("&HA49EA")
+                ' &HA49EA is 674282.
+                i = &HA49EA
                 frmMain.chkSSIgnoreItemRequirements.Enabled = True
             Else
                 frmMain.chkSSIgnoreItemRequirements.Enabled = False
@@ -155,7 +155,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H8E81D is 583709. As in the previous check, 144 marks the patched byte, but the
                 ' unpatched byte here is 217.
-                i = CInt("&H8E81D")
+                i = &H8E81D
                 frmMain.chkSSRemoveDeathPenalty.Enabled = True
             Else
                 frmMain.chkSSRemoveDeathPenalty.Enabled = False
@@ -181,7 +181,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HF9004 is 1019908. The patched byte is again 144 and the unpatched byte is 232.
-                i = CInt("&HF9004")
+                i = &HF9004
                 frmMain.chkSSRemoveSkillCooldown.Enabled = True
             Else
                 frmMain.chkSSRemoveSkillCooldown.Enabled = False
@@ -208,7 +208,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H7C3F7 is 508919. The patched and unpatched bytes here are 235 and 116, the
                 ' same pair used by the undo-mastery check in Tqit.exe.
-                i = CInt("&H7C3F7")
+                i = &H7C3F7
                 frmMain.chkSSDisableZeusSpeech.Enabled = True
             Else
                 frmMain.chkSSDisableZeusSpeech.Enabled = False
@@ -235,7 +235,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HC19D is 49565. From here on, several checks compare the whole Integer returned
                 ' by GetInteger instead of a single byte, and each known state must match exactly.
-                i = CInt("&HC19D")
+                i = &HC19D
                 frmMain.chkSSMoneyNeverGoesDown.Enabled = True
             Else
                 frmMain.chkSSMoneyNeverGoesDown.Enabled = False
@@ -265,7 +265,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H1A997 is 108951, which is 40 bytes past the offset of the energy check that
                 ' follows.
-                i = CInt("&H1A997")
+                i = &H1A997
                 frmMain.chkSSUnlimitedHealthPlayerMonsters.Enabled = True
             Else
                 frmMain.chkSSUnlimitedHealthPlayerMonsters.Enabled = False
@@ -294,7 +294,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H1A96F is 108911. Applied is -1869574000 as in the two checks above, and
                 ' unpatched is 69485785.
-                i = CInt("&H1A96F")
+                i = &H1A96F
                 frmMain.chkSSUnlimitedEnergyPlayerMonsters.Enabled = True
             Else
                 frmMain.chkSSUnlimitedEnergyPlayerMonsters.Enabled = False
@@ -322,7 +322,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H45A42 is 285250. Both known values are negative, so the stored Integer has its
                 ' top bit set in either state.
-                i = CInt("&H45A42")
+                i = &H45A42
                 frmMain.chkSSDisplayAnger.Enabled = True
             Else
                 frmMain.chkSSDisplayAnger.Enabled = False
@@ -350,7 +350,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HCDC8B is 842891. The patched value -2037840149 and the unpatched value
                 ' -2037840266 differ by 117.
-                i = CInt("&HCDC8B")
+                i = &HCDC8B
                 frmMain.chkBmanPotionStacking.Enabled = True
             Else
                 frmMain.chkBmanPotionStacking.Enabled = False
@@ -377,7 +377,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H38C45 is 232517.
-                i = CInt("&H38C45")
+                i = &H38C45
                 frmMain.chkBmanFlyingBodies.Enabled = True
             Else
                 frmMain.chkBmanFlyingBodies.Enabled = False
@@ -404,7 +404,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H38EAC is 233132, which is 615 bytes after the flying-bodies offset.
-                i = CInt("&H38EAC")
+                i = &H38EAC
                 frmMain.chkBmanShowDamage.Enabled = True
             Else
                 frmMain.chkBmanShowDamage.Enabled = False
@@ -432,7 +432,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H4F41A is 324634. The unique-chance Short further down reads at &H4F480, 102
                 ' bytes later.
-                i = CInt("&H4F41A")
+                i = &H4F41A
                 frmMain.chkBmanRockinCriticals.Enabled = True
             Else
                 frmMain.chkBmanRockinCriticals.Enabled = False
@@ -461,7 +461,7 @@ Module modModsIT
                 ' The three relic checks read at &HAAA44, &HAA71F and &HAA52F (698948, 698143 and
                 ' 697647). Each is detected on its own, so any combination of them can show as
                 ' applied.
-                i = CInt("&HAAA44")
+                i = &HAAA44
                 frmMain.chkBmanRelicsInUniques.Enabled = True
             Else
                 frmMain.chkBmanRelicsInUniques.Enabled = False
@@ -488,7 +488,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HAA71F is 698143. Applied is -342883920 and unpatched is -339700465.
-                i = CInt("&HAA71F")
+                i = &HAA71F
                 frmMain.chkBmanRelicsInAll.Enabled = True
             Else
                 frmMain.chkBmanRelicsInAll.Enabled = False
@@ -516,7 +516,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' Unlike the other two relic checks, this one reads a single byte: 179 means
                 ' applied and 50 means unpatched.
-                i = CInt("&HAA52F")
+                i = &HAA52F
                 frmMain.chkBmanRelicsAreRelative.Enabled = True
             Else
                 frmMain.chkBmanRelicsAreRelative.Enabled = False
@@ -545,7 +545,7 @@ Module modModsIT
             ' enabled only below, when IsEnabled returns 0 or 1.
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HE18E is 57742.
-                i = CInt("&HE18E")
+                i = &HE18E
             Else
                 frmMain.chkBmanRemoveBrokenItems.Enabled = False
             End If
@@ -575,7 +575,7 @@ Module modModsIT
                 ' &H187E47 is 1605191. This game.dll check drives chkBmanNoArtifactIngredients,
                 ' which is a separate checkbox from the Tqit.exe check of similar name further
                 ' down. Each checkbox reflects only its own file.
-                i = CInt("&H187E47")
+                i = &H187E47
                 frmMain.chkBmanNoArtifactIngredients.Enabled = True
             Else
                 frmMain.chkBmanNoArtifactIngredients.Enabled = False
@@ -604,7 +604,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H4F480 is 324736. This is the only check that reads a Short, because the stored
                 ' value is itself the multiplier shown in the label.
-                i = CInt("&H4F480")
+                i = &H4F480
                 frmMain.chkBmanUniqueChanceMultiplier.Enabled = True
             Else
                 frmMain.chkBmanUniqueChanceMultiplier.Enabled = False
@@ -642,7 +642,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HAF423 is 717859, and the uncommon-items offset &HAFF0D is 720653. The two
                 ' checks are independent, so each checkbox tracks only its own offset.
-                i = CInt("&HAF423")
+                i = &HAF423
                 frmMain.chkBmanRemoveCommonItems.Enabled = True
             Else
                 frmMain.chkBmanRemoveCommonItems.Enabled = False
@@ -669,7 +669,7 @@ Module modModsIT
             'remove uncommon items
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
-                i = CInt("&HAFF0D")
+                i = &HAFF0D
                 frmMain.chkBmanRemoveUncommonItems.Enabled = True
             Else
                 frmMain.chkBmanRemoveUncommonItems.Enabled = False
@@ -697,7 +697,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H38FD7 is 233431, which is 299 bytes after the show-damage offset.
-                i = CInt("&H38FD7")
+                i = &H38FD7
                 frmMain.chkBmanShowPetDamage.Enabled = True
             Else
                 frmMain.chkBmanShowPetDamage.Enabled = False
@@ -724,7 +724,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HA8D03 is 691459. Applied is 1787844696 and unpatched is 1781289215.
-                i = CInt("&HA8D03")
+                i = &HA8D03
                 frmMain.chkBmanShowHidden.Enabled = True
             Else
                 frmMain.chkBmanShowHidden.Enabled = False
@@ -751,7 +751,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H14D300 is 1364736. The five Raven checks read from one region of about 130
                 ' bytes: 1364736, 1364786, 1364834, 1364847 and 1364861.
-                i = CInt("&H14D300")
+                i = &H14D300
                 frmMain.chkRavenExperienceMultiplier.Enabled = True
             Else
                 frmMain.chkRavenExperienceMultiplier.Enabled = False
@@ -783,7 +783,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H14D332 is 1364786, which is 50 bytes after the experience byte.
-                i = CInt("&H14D332")
+                i = &H14D332
                 frmMain.chkRavenStatsPerLevel.Enabled = True
             Else
                 frmMain.chkRavenStatsPerLevel.Enabled = False
@@ -815,7 +815,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H14D362 is 1364834.
-                i = CInt("&H14D362")
+                i = &H14D362
                 frmMain.chkRavenSkillsPerLevel.Enabled = True
             Else
                 frmMain.chkRavenSkillsPerLevel.Enabled = False
@@ -846,7 +846,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H14D37D is 1364861. This Raven check reads an Integer rather than a byte.
-                i = CInt("&H14D37D")
+                i = &H14D37D
                 frmMain.chkRavenChanceMultiplier.Enabled = True
             Else
                 frmMain.chkRavenChanceMultiplier.Enabled = False
@@ -886,7 +886,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H14D36F is 1364847, which lies between the skill-points byte and the
                 ' chest-chance Integer.
-                i = CInt("&H14D36F")
+                i = &H14D36F
                 frmMain.chkRavenChestItems.Enabled = True
             Else
                 frmMain.chkRavenChestItems.Enabled = False
@@ -921,7 +921,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H8245E is 533598. The patched byte is 144 and the unpatched byte is 15.
-                i = CInt("&H8245E")
+                i = &H8245E
                 frmMain.chkAGRUNoGoldDrops.Enabled = True
             Else
                 frmMain.chkAGRUNoGoldDrops.Enabled = False
@@ -958,7 +958,7 @@ Module modModsIT
             i = 0
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HE9E3 is 59875.
-                i = CInt("&HE9E3")
+                i = &HE9E3
                 frmMain.chkMaxSoundFreezeTime.Enabled = True
             Else
                 frmMain.chkMaxSoundFreezeTime.Enabled = False
@@ -978,7 +978,7 @@ Module modModsIT
                     If frmMain.cboVersion.Text = "1.10 IT" Then
                         ' The Single starts one byte after the flag byte (&HE9E4 is 59876), so the
                         ' stored value directly follows the byte tested above.
-                        offset = CInt("&HE9E4")
+                        offset = &HE9E4
                     End If
 
                     If offset > 0 Then
@@ -1026,7 +1026,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &H93C2C is 605228 within Tqit.exe. The patched byte is 235 and the unpatched
                 ' byte is 116.
-                i = CInt("&H93C2C")
+                i = &H93C2C
                 frmMain.chkSSUndoMasteryAnytime.Enabled = True
             Else
                 frmMain.chkSSUndoMasteryAnytime.Enabled = False
@@ -1055,7 +1055,7 @@ Module modModsIT
                 ' &H684DA is 427226. This is the executable's own artifact-ingredients check,
                 ' independent of the one in game.dll. The patched byte is 144 and the unpatched
                 ' byte is 116.
-                i = CInt("&H684DA")
+                i = &H684DA
                 frmMain.chkSSNoArtifactIngredients.Enabled = True
             Else
                 frmMain.chkSSNoArtifactIngredients.Enabled = False
@@ -1083,7 +1083,7 @@ Module modModsIT
             If frmMain.cboVersion.Text = "1.10 IT" Then
                 ' &HB8D17 is 757015. It is compared as an Integer: 704754515 means applied and
                 ' 1394665603 means not applied.
-                i = CInt("&HB8D17")
+                i = &HB8D17
                 frmMain.chkBmanShowItemsToggle.Enabled = True
             Else
                 frmMain.chkBmanShowItemsToggle.Enabled = False
