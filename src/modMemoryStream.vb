@@ -4,8 +4,6 @@ Imports System.IO
 
 Module modMemoryStream
 
-	Private Const VB_TRUE As Short = -1
-
 	' reads the whole file into a memory stream
 	Public Sub OpenFile(ByVal strFile As String, ByRef objMemoryStream As MemoryStream)
 		Dim objFS As FileStream = Nothing

@@ -28,9 +28,6 @@ Module modModsTQ
         Dim objStream As MemoryStream = New MemoryStream
         Dim itm As Integer
         Dim intFile As Integer
-        ' Exists only so a single file number can be handed to FileClose, whose parameter is an
-        ' array of file numbers.
-        Dim ByteArray() As Integer
         ' Offsets are assigned below as strings such as "&H93B63". Visual Basic's
         ' string-to-Integer conversion accepts the &H prefix and parses the rest as hexadecimal,
         ' so "&H93B63" becomes 604003. Zero is kept as the marker for "this version has no offset
@@ -38,7 +35,7 @@ Module modModsTQ
         Dim lngPos As Integer
         ' Receives the floating-point value read from engine.dll, which is shown in the Freeze
         ' Time Of Day label when that tweak is found applied.
-        Dim sngPos As Single
+        Dim sngValue As Single
 
         'Backup game.dll
         If Not Exists(Application.StartupPath & "\game.bak") And Exists(Application.StartupPath & "\game.dll") Then FileCopy(CleanStr(Application.StartupPath & "\game.dll"), CleanStr(Application.StartupPath & "\game.bak")) : MsgBox("A backup file of your game.dll has been created for your convenience, if you encounter any problems, simply restore this file (game.bak).", MsgBoxStyle.OkOnly, "File Backup")
@@ -91,11 +88,8 @@ Module modModsTQ
                     ' to that version's probe offset.
                     FilePut(intFile, CByte(&H74), &H76764)
                     FilePut(intFile, CByte(&H4), &H76765)
-                    ' Wraps the file number in a one-element array so FileClose releases only the
-                    ' handle opened above.
-                    ReDim ByteArray(0)
-                    ByteArray(0) = intFile
-                    FileClose(ByteArray)
+                    ' Releases only the handle opened above.
+                    FileClose(intFile)
                 End If
             ElseIf frmMain.cboVersion.Text = "1.20" Then
                 bByte = GetByte(&H76710, objStream)
@@ -105,9 +99,7 @@ Module modModsTQ
                     MsgBox("An outdated version of the 'Ignore Item Requirements' mod was found, removing!", MsgBoxStyle.Exclamation, "Outdated Mod!")
                     FilePut(intFile, CByte(&H74), &H76710)
                     FilePut(intFile, CByte(&H4), &H76711)
-                    ReDim ByteArray(0)
-                    ByteArray(0) = intFile
-                    FileClose(ByteArray)
+                    FileClose(intFile)
                 End If
             End If
 
@@ -1114,10 +1106,10 @@ Module modModsTQ
                     ' Only a listed version sets lSngPos, so an unlisted one leaves it at zero and
                     ' keeps the existing label.
                     If lSngPos > 0 Then
-                        sngPos = GetSingle(lSngPos, objStream)
+                        sngValue = GetSingle(lSngPos, objStream)
                         ' The stored Single is shown in the label. For example, a value of 12.5
                         ' becomes "Freeze Time Of Day <12.5>".
-                        frmMain.chkMaxSoundFreezeTime.Text = "Freeze Time Of Day <" & sngPos & ">"
+                        frmMain.chkMaxSoundFreezeTime.Text = "Freeze Time Of Day <" & sngValue & ">"
                     End If
                 ElseIf bByte = 139 Then
                     ' In both the original and the unknown state the label is restored. This drops
