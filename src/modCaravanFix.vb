@@ -18,7 +18,7 @@ Module modCaravanFix
 		Dim intCounter As Integer
 		Dim bytSlashLen As Byte
 		Dim strTemp As String
-		Dim strRetValue As Short
+		Dim intRetValue As Short
 		Dim intOrigChksum As Integer
 		Dim intNewChksum As Integer
 		Dim bytCaravanFiles As Short
@@ -100,7 +100,7 @@ Module modCaravanFix
 					Kill(strPath & strFile)
 					FileCopy(strPath & strFile & "tmp", strPath & strFile)
 					Kill(strPath & strFile & "tmp")
-					strRetValue = 1
+					intRetValue = 1
 				End If
 				' The checksum is recomputed even when the path was kept, and offset 1 is written
 				' only when it differs.
@@ -109,16 +109,16 @@ Module modCaravanFix
 				FileGet(bytFileNumber, intNewChksum, 1)
 				If intNewChksum <> intOrigChksum Then
 					FilePut(bytFileNumber, intOrigChksum, 1)
-					If strRetValue = 0 Then strRetValue = 2
+					If intRetValue = 0 Then intRetValue = 2
 				End If
 				FileClose(bytFileNumber)
 			End If
 			System.Windows.Forms.Application.DoEvents()
 		Next bytCounter2
 TheEnd:
-		Return strRetValue
+		Return intRetValue
 ErrorCatch:
-		strRetValue = -1
+		intRetValue = -1
 		FileClose(bytFileNumber, bytFileNumber2)
 		ErrorEvent(Err.Number, Err.Description, Err.Source, "(FixCaravanFiles() Error)")
 		GoTo TheEnd

@@ -17,7 +17,6 @@ Module modChecksum
 		Dim bytByte2 As Short
 		Dim bytByte3 As Short
 		Dim bytByte4 As Short
-		Dim bytChecksum As Short
 		Dim bytOverflow As Short
 		Dim strChksum As String
 		On Error GoTo ErrorCatch
@@ -42,7 +41,6 @@ Module modChecksum
 		bytByte2 = 0
 		bytByte3 = 0
 		bytByte4 = 0
-		bytChecksum = 0
 		' Each step shifts the four-byte value left by one bit and adds the next byte plus the bit
 		' fed back from the previous step. Carries move from bytByte1 upward: bytByte1 200 with
 		' input 100 gives 500, so 1 carries into bytByte2 and bytByte1 keeps 244.
@@ -64,9 +62,8 @@ Module modChecksum
 				bytByte4 = bytByte4 + (bytByte3 - bytByte3 Mod 256) / 256
 				bytByte3 = bytByte3 Mod 256
 			End If
-			' Anything above bytByte4 is dropped, and bytChecksum is reset to 0 on every step.
+			' Anything above bytByte4 is dropped.
 			If bytByte4 > 255 Then
-				bytChecksum = (bytByte4 - bytByte4 Mod 256) / 256
 				bytByte4 = bytByte4 Mod 256
 			End If
 			' Bit 7 of bytByte4 leaves on the next shift, so it is added back with the next byte
@@ -76,7 +73,6 @@ Module modChecksum
 			Else
 				bytOverflow = 0
 			End If
-			bytChecksum = 0
 		Next intCounter
 		' The label is hidden first, so only the single matching case below shows it.
 		frmMain.lblD2D.Visible = False
@@ -127,7 +123,6 @@ ErrorCatch:
 		Dim bytByte2 As Short
 		Dim bytByte3 As Short
 		Dim bytByte4 As Short
-		Dim bytChecksum As Short
 		Dim bytOverflow As Short
 		On Error GoTo ErrorCatch
 		bytFile = FreeFile()
@@ -162,7 +157,6 @@ ErrorCatch:
 		bytByte2 = 0
 		bytByte3 = 0
 		bytByte4 = 0
-		bytChecksum = 0
 		For intCounter = 1 To bytStart
 			intTemp = bytData(intCounter) + bytOverflow
 			bytByte1 = bytByte1 * 2 + intTemp
@@ -182,7 +176,6 @@ ErrorCatch:
 				bytByte3 = bytByte3 Mod 256
 			End If
 			If bytByte4 > 255 Then
-				bytChecksum = (bytByte4 - bytByte4 Mod 256) / 256
 				bytByte4 = bytByte4 Mod 256
 			End If
 			If bytByte4 And 128 Then
@@ -190,7 +183,6 @@ ErrorCatch:
 			Else
 				bytOverflow = 0
 			End If
-			bytChecksum = 0
 		Next intCounter
 		CreateGameChecksum = Chr(CByte(bytByte1)) & Chr(CByte(bytByte2)) & Chr(CByte(bytByte3)) & Chr(CByte(bytByte4))
 		FileClose(bytFile)
